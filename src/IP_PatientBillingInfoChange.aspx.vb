@@ -11,50 +11,6 @@ Imports System.Text.RegularExpressions
 Public Class IP_PatientBillingInfoChange
     Inherits System.Web.UI.Page
 
-    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
-    Protected WithEvents divLoadMessage As Global.System.Web.UI.UpdateProgress
-    Protected WithEvents hidOpnKey As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hidMode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents txtPatient As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents lblPatName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblGender As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblDOB As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblYearAge As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblMonthAge As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblDayAge As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblAddress As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblguardian As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblMobile As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents hdnAddr1 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnAddr2 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnAddr3 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnAddr4 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnsaCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnSex As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnMobile As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnEmail As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents lblEmail As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents cmbtitle As Global.System.Web.UI.WebControls.DropDownList
-    Protected WithEvents txtPtName As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents cmbGender As Global.System.Web.UI.WebControls.DropDownList
-    Protected WithEvents txtDOB As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtYear As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtMonth As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtDay As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtAddr1 As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtAddr2 As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtAddr3 As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtAddr4 As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtGuardian As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtNewMobileNo As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtNewEmail As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtFrom As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
-    Protected WithEvents btnSave As Global.System.Web.UI.HtmlControls.HtmlInputButton
-    Protected WithEvents btnClose As Global.System.Web.UI.HtmlControls.HtmlInputButton
-    Protected WithEvents btnLoad As Global.System.Web.UI.HtmlControls.HtmlInputButton
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
-
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim objGenFun As New GenFunction
         Try

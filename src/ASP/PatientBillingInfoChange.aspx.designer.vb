@@ -1,5 +1,4 @@
-Namespace ASP
-Partial Public Class ip_patientbillinginfochange_aspx
+Partial Public Class IP_PatientBillingInfoChange
 
     '''<summary>
     '''ScriptManager control.
@@ -388,4 +387,3 @@ Partial Public Class ip_patientbillinginfochange_aspx
     '''</remarks>
     Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
 End Class
-End Namespace

@@ -8,6 +8,7 @@ Namespace ASP
 <CompilerGlobalScope()>
 Partial Public Class ip_patientbillinginfochange_aspx
     Inherits Global.IP_PatientBillingInfoChange
+    Implements Global.System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -132,7 +133,7 @@ Partial Public Class ip_patientbillinginfochange_aspx
         Me.WriteUTF8ResourceString(__w, 0, 424, True)
         parameterContainer.Controls(5).RenderControl(__w)
         Me.WriteUTF8ResourceString(__w, 424, 1087, True)
-        DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+        __w.Write(DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture))
         Me.WriteUTF8ResourceString(__w, 1511, 6891, True)
         ' Formatted with the server's current culture and a 12-hour clock with AM/PM, so the text
         ' can differ between servers with different regional settings.
