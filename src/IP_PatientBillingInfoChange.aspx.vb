@@ -293,7 +293,7 @@ Public Class IP_PatientBillingInfoChange
     Public Function IsEmail(ByVal email As String) As Boolean
         ' The pattern is case-sensitive and built without options, so only lowercase letters pass.
         ' Static keeps it per page instance, and each request gets a new page.
-        Static emailExpression As Regex = New Regex("^[_a-z0-9-]+(.[a-z0-9-]+)@[a-z0-9-]+(.[a-z0-9-]+)*(.[a-z]{2,4})$")
+        Static emailExpression As Regex = New Regex("^[_a-z0-9-]+(.[a-z0-9-]+)*@[a-z0-9-]+(.[a-z0-9-]+)*(.[a-z]{2,4})$")
         Return emailExpression.IsMatch(email)
     End Function
 End Class
