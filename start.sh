@@ -11,7 +11,7 @@ FASTCGI_PORT=${FASTCGI_PORT:-9000}
 RUN=$ROOT/.run
 mkdir -p "$RUN"
 
-dotnet build src/App.vbproj -nologo -v q -clp:NoSummary
+dotnet build src/App.vbproj -nologo -v q
 
 pg_ctlcluster 15 main start >/dev/null 2>&1 || true
 su postgres -c "psql -tAc \"SELECT 1 FROM pg_roles WHERE rolname = 'cas'\"" | grep -q 1 ||

@@ -31,33 +31,21 @@ Public Class LoadPatientTests
 
     <Fact>
     Public Sub WithoutABirthDateTheAgeBoxesHoldTheStoredAge()
-        AddPatient("T/LOAD2", withDob:=False)
-        Dim page As New PageClient()
-        page.Open()
-        page.Fields("txtPatient") = "T/LOAD2"
-        page.PostBack("btnLoad")
+        Dim page As PageClient = PageClient.Loaded("T/LOAD2", withDob:=False)
         Assert.Equal("", page.Fields("txtDOB"))
         Assert.Equal("1/1/1", page.Fields("txtYear") & "/" & page.Fields("txtMonth") & "/" & page.Fields("txtDay"))
     End Sub
 
-    <Fact>
-    Public Sub AnUnknownOrMalformedIdIsRefusedAndClearsTheForm()
-        AddPatient("T/LOAD3")
-        Dim page As New PageClient()
-        page.Open()
-        page.Fields("txtPatient") = "T/LOAD3"
+    <Theory>
+    <InlineData("T/NONE", "No details found")>
+    <InlineData("T*LOAD3", "Invalid Patient ID")>
+    Public Sub AnUnknownOrMalformedIdIsRefusedAndClearsTheForm(ByVal id As String, ByVal message As String)
+        Dim page As PageClient = PageClient.Loaded("T/LOAD3")
+        page.Fields("txtPatient") = id
         page.PostBack("btnLoad")
-        page.Fields("txtPatient") = "T/NONE"
-        page.PostBack("btnLoad")
-        Assert.Contains("ShowError('Warning','No details found');", page.Response)
+        Assert.Contains("ShowError('Warning','" & message & "');", page.Response)
         Assert.Equal("", page.Label("lblPatName"))
         Assert.Equal("", page.Fields("txtPtName"))
-        page.Fields("txtPatient") = "T/LOAD3"
-        page.PostBack("btnLoad")
-        page.Fields("txtPatient") = "T*LOAD3"
-        page.PostBack("btnLoad")
-        Assert.Contains("ShowError('Warning','Invalid Patient ID');", page.Response)
-        Assert.Equal("", page.Label("lblPatName"))
     End Sub
 
     <Theory>

@@ -17,6 +17,16 @@ Public Class PageClient
     ''' <summary>The whole text of the last answer: the page, or the async postback's delta.</summary>
     Public Property Response As String
 
+    ''' <summary>A page that has loaded this patient, added anew as TestDb.AddPatient adds it.</summary>
+    Public Shared Function Loaded(ByVal ptno As String, Optional ByVal query As String = "", Optional ByVal withDob As Boolean = True) As PageClient
+        AddPatient(ptno, withDob)
+        Dim page As New PageClient()
+        page.Open(query)
+        page.Fields("txtPatient") = ptno
+        page.PostBack("btnLoad")
+        Return page
+    End Function
+
     Public Function Open(Optional ByVal strQuery As String = "") As String
         query = strQuery
         Response = client.GetStringAsync(Url & query).Result

@@ -4,20 +4,11 @@ Imports Xunit
 
 Public Class SaveChangeTests
 
-    Private Shared Function Loaded(ByVal ptno As String, Optional ByVal query As String = "", Optional ByVal withDob As Boolean = True) As PageClient
-        AddPatient(ptno, withDob)
-        Dim page As New PageClient()
-        page.Open(query)
-        page.Fields("txtPatient") = ptno
-        page.PostBack("btnLoad")
-        Return page
-    End Function
-
     <Theory>
     <InlineData("T/SAVE1", "", "IP")>
     <InlineData("T/SAVE2", "?CModule=OP", "OP")>
     Public Sub SaveKeepsTheOldAndNewValuesAndUpdatesThePatient(ByVal ptno As String, ByVal query As String, ByVal cModule As String)
-        Dim page As PageClient = Loaded(ptno, query)
+        Dim page As PageClient = PageClient.Loaded(ptno, query)
         page.Fields("txtPtName") = "JOHN M MATHEW"
         page.Fields("txtAddr2") = "near church"
         page.Fields("txtNewMobileNo") = "9847111111"
@@ -44,7 +35,7 @@ Public Class SaveChangeTests
     <InlineData("txtNewEmail", "a@b", "Not a valid email id")>
     Public Sub EachCheckStopsTheSaveWithItsMessage(ByVal field As String, ByVal value As String, ByVal message As String)
         Dim ptno As String = "T/CHECK-" & field.ToUpperInvariant()
-        Dim page As PageClient = Loaded(ptno)
+        Dim page As PageClient = PageClient.Loaded(ptno)
         page.Fields(field) = value
         page.PostBack("btnSave")
         Assert.Contains("ShowError('Warning','" & message & "');", page.Response)
@@ -54,7 +45,7 @@ Public Class SaveChangeTests
 
     <Fact>
     Public Sub BlankAgesAndAnUnknownOldBirthDateAreStoredAsNoValue()
-        Dim page As PageClient = Loaded("T/SAVE3", withDob:=False)
+        Dim page As PageClient = PageClient.Loaded("T/SAVE3", withDob:=False)
         page.Fields("txtDOB") = "01/02/1991"
         page.Fields("txtYear") = ""
         page.Fields("txtMonth") = " "
@@ -94,7 +85,7 @@ Public Class SaveChangeTests
     <InlineData("T/EMAIL2", "Ab@mail.com", False)>
     <InlineData("T/EMAIL3", "ab@@mail.com", False)>
     Public Sub IsEmailTakesLowercaseAddressesWithADomain(ByVal ptno As String, ByVal email As String, ByVal ok As Boolean)
-        Dim page As PageClient = Loaded(ptno)
+        Dim page As PageClient = PageClient.Loaded(ptno)
         page.Fields("txtNewEmail") = email
         page.PostBack("btnSave")
         Assert.Contains(If(ok, "ShowError('Info','Data saved successfully');", "ShowError('Warning','Not a valid email id');"), page.Response)
