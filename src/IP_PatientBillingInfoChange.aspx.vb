@@ -291,9 +291,9 @@ Public Class IP_PatientBillingInfoChange
     End Sub
 
     Public Function IsEmail(ByVal email As String) As Boolean
-        ' The pattern is case-sensitive and built without options, so only lowercase letters pass.
-        ' Static keeps it per page instance, and each request gets a new page.
-        Static emailExpression As Regex = New Regex("^[_a-z0-9-]+(.[a-z0-9-]+)*@[a-z0-9-]+(.[a-z0-9-]+)*(.[a-z]{2,4})$")
+        ' Letters pass in either case, dots are literal and the last domain part is two or more
+        ' letters. Static keeps it per page instance, and each request gets a new page.
+        Static emailExpression As Regex = New Regex("^[_a-z0-9-]+(\.[a-z0-9-]+)*@[a-z0-9-]+(\.[a-z0-9-]+)*(\.[a-z]{2,})$", RegexOptions.IgnoreCase)
         Return emailExpression.IsMatch(email)
     End Function
 End Class

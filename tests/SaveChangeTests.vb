@@ -81,10 +81,11 @@ Public Class SaveChangeTests
     End Sub
 
     <Theory>
-    <InlineData("T/EMAIL1", "ab@mail.com", True)>
-    <InlineData("T/EMAIL2", "Ab@mail.com", False)>
+    <InlineData("T/EMAIL1", "Ab@Mail.com", True)>
+    <InlineData("T/EMAIL2", "ab@mail.online", True)>
     <InlineData("T/EMAIL3", "ab@@mail.com", False)>
-    Public Sub IsEmailTakesLowercaseAddressesWithADomain(ByVal ptno As String, ByVal email As String, ByVal ok As Boolean)
+    <InlineData("T/EMAIL4", "ab@mailxcom", False)>
+    Public Sub IsEmailTakesAddressesInEitherCaseWithADotBeforeEachDomainPart(ByVal ptno As String, ByVal email As String, ByVal ok As Boolean)
         Dim page As PageClient = PageClient.Loaded(ptno)
         page.Fields("txtNewEmail") = email
         page.PostBack("btnSave")
