@@ -132,6 +132,8 @@ Public Class IP_PatientBillingInfoChange
                 txtGuardian.Value = dt.Rows(0)("ptc_guardian").ToString()
                 lblguardian.InnerText = dt.Rows(0)("ptc_guardian").ToString()
                 txtFrom.Value = objGenFun.GetDateString(Date.Today, "dd/MM/yyyy")
+                ' Save takes only the ID of the patient loaded in full.
+                ViewState("PatientNo") = strPatId
             Else
                 objGenFun.RunScript(Me, "ShowError('Warning','No details found');", True)
             End If
@@ -184,6 +186,7 @@ Public Class IP_PatientBillingInfoChange
             txtNewMobileNo.Value = ""
             txtNewEmail.Value = ""
             lblEmail.InnerText = ""
+            ViewState("PatientNo") = Nothing
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -195,10 +198,15 @@ Public Class IP_PatientBillingInfoChange
             Dim objBillBLL As New BillingBLL
             Dim objchange As New Cylaza.Mediware.CAS.Core.PatientBillingInfoChange
             Dim strRes As String = ""
-            ' Only a non-empty ID is required here, so the change is built from whatever the
-            ' fields hold at this point.
+            ' The ID must be the one the fields were loaded for, so that an ID typed after the
+            ' load is not saved with another patient's details.
             If txtPatient.Value.Trim = "" Then
                 objGenFun.RunScript(Me, "ShowError('Warning','Enter Patient ID');", True)
+                txtPatient.Focus()
+                Exit Sub
+            End If
+            If txtPatient.Value <> ViewState("PatientNo") Then
+                objGenFun.RunScript(Me, "ShowError('Warning','Load the patient before saving');", True)
                 txtPatient.Focus()
                 Exit Sub
             End If

@@ -57,15 +57,22 @@ Public Class SaveChangeTests
 
     <Fact>
     Public Sub ASaveForANumberWithNoRecordFailsAndLeavesNoHistory()
-        TestDb.Query("DELETE FROM patient_billing_info_change WHERE pbc_ptno = 'T/NONE'")
-        Dim page As New PageClient()
-        page.Open()
-        page.Fields("txtPatient") = "T/NONE"
-        page.Fields("txtDOB") = "01/02/1991"
-        page.Fields("txtFrom") = "15/12/2026"
+        Dim page As PageClient = PageClient.Loaded("T/GONE")
+        TestDb.Query("DELETE FROM patient WHERE ptc_ptno = 'T/GONE'")
         page.PostBack("btnSave")
         Assert.Contains("ShowError('Error','Failed to Save');", page.Response)
-        Assert.Equal(0, TestDb.Query("SELECT 1 FROM patient_billing_info_change WHERE pbc_ptno = 'T/NONE'").Rows.Count)
+        Assert.Equal(0, TestDb.Query("SELECT 1 FROM patient_billing_info_change WHERE pbc_ptno = 'T/GONE'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AnIdTypedAfterTheLoadIsNotSavedWithTheLoadedDetails()
+        AddPatient("T/OTHER")
+        Dim page As PageClient = PageClient.Loaded("T/SAVE4")
+        page.Fields("txtPtName") = "JOHN M MATHEW"
+        page.Fields("txtPatient") = "T/OTHER"
+        page.PostBack("btnSave")
+        Assert.Contains("ShowError('Warning','Load the patient before saving');", page.Response)
+        Assert.Equal("JOHN MATHEW", TestDb.Query("SELECT ptc_name FROM patient WHERE ptc_ptno = 'T/OTHER'").Rows(0)(0))
     End Sub
 
     <Theory>
