@@ -84,7 +84,7 @@ Public Class IP_PatientBillingInfoChange
                 txtNewMobileNo.Value = dt.Rows(0)("Ptc_mobile").ToString()
                 hdnsaCode.Value = dt.Rows(0)("SalutationCode").ToString()
                 ' Both dropdowns must hold the stored code. A code missing from the list stops the
-                ' load in the Catch, leaving the fields below it as cleared.
+                ' load in the Catch, which clears the form again.
                 cmbtitle.SelectedValue = dt.Rows(0)("SalutationCode").ToString()
                 txtPtName.Value = dt.Rows(0)("PatientName").ToString()
                 cmbGender.SelectedValue = dt.Rows(0)("PTC_SEX").ToString()
@@ -139,6 +139,8 @@ Public Class IP_PatientBillingInfoChange
             End If
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            clear()
+            objGenFun.RunScript(Me, "ShowError('Error','Failed to Load');", True)
         End Try
 
     End Sub
