@@ -27,8 +27,9 @@ Public Class IP_PatientBillingInfoChange
                 cmbtitle.DataBind()
             End If
         Catch ex As Exception
-            ' Errors are only logged, and the user gets no message from this handler.
+            ' Errors are logged, and the user is told that the page did not load.
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            objGenFun.RunScript(Me, "ShowError('Error','Failed to Load');", True)
         End Try
     End Sub
 
@@ -66,17 +67,16 @@ Public Class IP_PatientBillingInfoChange
                 lblDayAge.InnerText = dt.Rows(0)("PTN_DAYAGE").ToString()
                 Dim strAdd As String = ""
                 strAdd = dt.Rows(0)("PTC_LOADD1").ToString()
-                ' A part is appended only while the text built so far is non-empty. "A","","C","D"
-                ' gives "A,C,D", but "","B","C","D" gives "" because a blank first line stops all
-                ' the others.
-                If strAdd <> "" And dt.Rows(0)("PTC_LOADD2").ToString() <> "" Then
-                    strAdd = strAdd & "," & dt.Rows(0)("PTC_LOADD2").ToString()
+                ' Blank parts are skipped, and a comma goes only between parts: "A","","C","D"
+                ' gives "A,C,D" and "","B","C","D" gives "B,C,D".
+                If dt.Rows(0)("PTC_LOADD2").ToString() <> "" Then
+                    strAdd = strAdd & IIf(strAdd <> "", ",", "") & dt.Rows(0)("PTC_LOADD2").ToString()
                 End If
-                If strAdd <> "" And dt.Rows(0)("PTC_LOADD3").ToString() <> "" Then
-                    strAdd = strAdd & "," & dt.Rows(0)("PTC_LOADD3").ToString()
+                If dt.Rows(0)("PTC_LOADD3").ToString() <> "" Then
+                    strAdd = strAdd & IIf(strAdd <> "", ",", "") & dt.Rows(0)("PTC_LOADD3").ToString()
                 End If
-                If strAdd <> "" And dt.Rows(0)("PTC_LOADD4").ToString() <> "" Then
-                    strAdd = strAdd & "," & dt.Rows(0)("PTC_LOADD4").ToString()
+                If dt.Rows(0)("PTC_LOADD4").ToString() <> "" Then
+                    strAdd = strAdd & IIf(strAdd <> "", ",", "") & dt.Rows(0)("PTC_LOADD4").ToString()
                 End If
                 lblAddress.InnerText = strAdd
                 lblMobile.InnerText = dt.Rows(0)("Ptc_mobile").ToString()
@@ -297,6 +297,7 @@ Public Class IP_PatientBillingInfoChange
             End If
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            objGenFun.RunScript(Me, "ShowError('Error','Failed to Save');", True)
         End Try
     End Sub
 
